@@ -108,6 +108,9 @@ Public Class Array
             ShagSpr.Visible = False : Label6.Visible = False
         End If
     End Sub
+    Private Sub ShagSpr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShagSpr.Click
+        ShagSpr.Text = ""
+    End Sub
     Private Sub ShagSpr_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ShagSpr.KeyUp
         If Not IsNumeric(ShagSpr.Text) Then
             ShagSpr.Text = 0
@@ -396,7 +399,7 @@ Public Class Array
         Label_Blink.BackColor = Color.AntiqueWhite : Label_Blink.Text = vNamCentrT : TMR.Stop()
         ViAp.ActiveWindow.DeselectAll() : Me.Show()
     End Sub
-    Private Sub Label_Blink_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label_Blink_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label_Blink.DoubleClick
         ViAp.ActiveWindow.DeselectAll()
         vNamCentrT = "" : Label_Blink.Text = vNot_Sel : Label_Blink.BackColor = Color.Turquoise
     End Sub

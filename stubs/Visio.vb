@@ -26,7 +26,7 @@ Namespace Microsoft.Office.Interop.Visio
 
         Private Sub New(path As String)
             ActivePage = New Page(Me, File.ReadAllLines(path))
-            ActiveWindow = New Window(Me, New PageWindow(System.IO.Path.GetFileName(path), ActivePage))
+            ActiveWindow = New Window(New PageWindow(System.IO.Path.GetFileName(path), ActivePage))
             AddHandler System.Windows.Forms.Application.ApplicationExit, Sub() ActivePage.Lines().ForEach(AddressOf Console.WriteLine)
         End Sub
 
@@ -55,13 +55,12 @@ Namespace Microsoft.Office.Interop.Visio
     End Class
 
     Public Class Window
-        Private ReadOnly app As Application
         Friend ReadOnly View As PageWindow
 
         Public ReadOnly Property Selection As New Selection
 
-        Friend Sub New(app As Application, view As PageWindow)
-            Me.app = app : Me.View = view
+        Friend Sub New(view As PageWindow)
+            Me.View = view
             view.Attach(Me)
         End Sub
 

@@ -4,7 +4,7 @@
 Namespace Microsoft.Office.Interop.Visio
 
     Public Enum VisSelectArgs
-        visSelect = 2
+        visSelect
     End Enum
 
     ''' <summary>
@@ -20,7 +20,12 @@ Namespace Microsoft.Office.Interop.Visio
 
         Friend Shared Function Running() As Application
             Dim path As String = Environment.GetEnvironmentVariable("VISIO_PAGE")
-            If opened Is Nothing AndAlso path <> "" AndAlso File.Exists(path) Then opened = New Application(path)
+            If opened Is Nothing AndAlso path <> "" Then
+                Try
+                    opened = New Application(path)
+                Catch unreadable As Exception When TypeOf unreadable Is IOException OrElse TypeOf unreadable Is UnauthorizedAccessException
+                End Try
+            End If
             Return opened
         End Function
 

@@ -141,7 +141,7 @@ Namespace Microsoft.Office.Interop.Visio
             For Each cell As KeyValuePair(Of String, String) In source.Formulas
                 shape.Formulas(cell.Key) = cell.Value
             Next
-            shape.Text = source.Text
+            shape.label = source.label
             Return shape
         End Function
 
@@ -233,7 +233,7 @@ Namespace Microsoft.Office.Interop.Visio
 
     Public Class Shape
         Private ReadOnly page As Page
-        Private label As String = ""
+        Friend label As String = ""
         Friend ReadOnly Formulas As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
 
         Public ReadOnly Property Name As String
@@ -376,7 +376,7 @@ Namespace Microsoft.Office.Interop.Visio
                 Return -Term()
             ElseIf c = "("c Then
                 Return Bracket()
-            ElseIf Char.IsDigit(c) OrElse text.Substring(at).StartsWith(NumberFormatInfo.CurrentInfo.NumberDecimalSeparator, StringComparison.Ordinal) Then
+            ElseIf Char.IsDigit(c) OrElse Ahead(NumberFormatInfo.CurrentInfo.NumberDecimalSeparator) Then
                 Return Number()
             ElseIf Char.IsLetter(c) OrElse c = "_"c Then
                 Dim word As String = Name()
@@ -398,26 +398,31 @@ Namespace Microsoft.Office.Interop.Visio
 
         Private Function Number() As Double
             Dim start As Integer = at, separator As String = NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
-            Do While at < text.Length AndAlso Char.IsDigit(text(at))
-                at += 1
-            Loop
-            If String.CompareOrdinal(text, at, separator, 0, separator.Length) = 0 Then at += separator.Length
-            Do While at < text.Length AndAlso Char.IsDigit(text(at))
-                at += 1
-            Loop
+            SkipDigits()
+            If Ahead(separator) Then at += separator.Length
+            SkipDigits()
             If at + 1 < text.Length AndAlso "eE".Contains(text(at)) AndAlso (Char.IsDigit(text(at + 1)) OrElse "+-".Contains(text(at + 1))) Then
                 at += 2
-                Do While at < text.Length AndAlso Char.IsDigit(text(at))
-                    at += 1
-                Loop
+                SkipDigits()
             End If
             Dim value As Double = Double.Parse(text.Substring(start, at - start), NumberStyles.Float, CultureInfo.CurrentCulture)
-            If String.Compare(text, at, "mm", 0, 2, StringComparison.OrdinalIgnoreCase) = 0 Then
+            If Ahead("mm") Then
                 at += 2 : Return value / 25.4
-            ElseIf String.Compare(text, at, "deg", 0, 3, StringComparison.OrdinalIgnoreCase) = 0 Then
+            ElseIf Ahead("deg") Then
                 at += 3 : Return value * Math.PI / 180
             End If
             Return value
+        End Function
+
+        Private Sub SkipDigits()
+            Do While at < text.Length AndAlso Char.IsDigit(text(at))
+                at += 1
+            Loop
+        End Sub
+
+        ''' <summary>Whether the text goes on with these characters, in either case.</summary>
+        Private Function Ahead(characters As String) As Boolean
+            Return String.Compare(text, at, characters, 0, characters.Length, StringComparison.OrdinalIgnoreCase) = 0
         End Function
 
         ''' <summary>A shape's or a cell's name, such as Sheet.3 or Char.Size.</summary>

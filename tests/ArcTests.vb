@@ -26,6 +26,14 @@ Public Class ArcTests
         AssertAt(Made(index), 100 + radius * Math.Cos(degrees * Math.PI / 180), 100 + radius * Math.Sin(degrees * Math.PI / 180))
     End Sub
 
+    ''' <summary>Neither the shape nor the centre is kept, and both labels show the text.</summary>
+    Private Shared Sub AssertBothForgotten(label As String)
+        Assert.Equal("", Form.vNamObjC)
+        Assert.Equal("", Form.vNamCentrC)
+        Assert.Equal(label, Form.PerObjText.Text)
+        Assert.Equal(label, Form.CentrObjText.Text)
+    End Sub
+
     <Fact>
     Public Sub PickersTakeTheShapeAndTheCentreAndAOneDShapeTurnsTheExtrasOff()
         Run(Sub()
@@ -53,10 +61,7 @@ Public Class ArcTests
                     Raise(picker, "Click")
                     Assert.InRange(watch.ElapsedMilliseconds, 4500, 30000)
                 Next
-                Assert.Equal("", Form.vNamObjC)
-                Assert.Equal("", Form.vNamCentrC)
-                Assert.Equal("Не выбрано", Form.PerObjText.Text)
-                Assert.Equal("Не выбрано", Form.CentrObjText.Text)
+                AssertBothForgotten("Не выбрано")
             End Sub)
     End Sub
 
@@ -71,20 +76,14 @@ Public Class ArcTests
                 AssertSelected("Centre")
                 Raise(Form.PerObjText, "DoubleClick")
                 Raise(Form.CentrObjText, "DoubleClick")
-                Assert.Equal("", Form.vNamObjC)
-                Assert.Equal("", Form.vNamCentrC)
-                Assert.Equal("Не выбрано", Form.PerObjText.Text)
-                Assert.Equal("Не выбрано", Form.CentrObjText.Text)
+                AssertBothForgotten("Не выбрано")
                 Dim spare As Visio.Shape = Page.Drop(Page.Shapes("Box"), 0, 0)
                 Pick(Form.Sel_Ferst, spare.Name)
                 Pick(Form.Sel_Centr, spare.Name)
                 spare.Delete()
                 Raise(Form.PerObjText, "MouseMove", Hover)
                 Raise(Form.CentrObjText, "MouseMove", Hover)
-                Assert.Equal("", Form.vNamObjC)
-                Assert.Equal("", Form.vNamCentrC)
-                Assert.Equal("Не выбран", Form.PerObjText.Text)
-                Assert.Equal("Не выбран", Form.CentrObjText.Text)
+                AssertBothForgotten("Не выбран")
             End Sub)
     End Sub
 
@@ -156,13 +155,8 @@ Public Class ArcTests
         Run(Sub()
                 Create("Box", Form.PoKrugu, "360", "3", False)
                 Dim copies As Integer() = {Form.vNamList(1), Form.vNamList(2)}
-                Raise(Form.UndoKr, "Click")
-                For Each id As Integer In copies
-                    AssertGone(id)
-                Next
+                AssertUndone(Form.UndoKr, copies)
                 AssertAt(Page.Shapes("Box"), 150, 100)
-                Assert.False(Form.UndoKr.Visible)
-                Assert.False(Form.Skolkosozdano.Visible)
             End Sub)
     End Sub
 End Class

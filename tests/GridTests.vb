@@ -114,13 +114,8 @@ Public Class GridTests
         Run(Sub()
                 Create("Box", "1", "3", "10", "20", "0", "0", False)
                 Dim copies As Integer() = {Form.vNamList(1), Form.vNamList(2)}
-                Raise(Form.UndoPr, "Click")
-                For Each id As Integer In copies
-                    AssertGone(id)
-                Next
+                AssertUndone(Form.UndoPr, copies)
                 AssertAt(Page.Shapes("Box"), 150, 100)
-                Assert.False(Form.UndoPr.Visible)
-                Assert.False(Form.Skolkosozdano.Visible)
             End Sub)
     End Sub
 End Class

@@ -101,13 +101,8 @@ Public Class TextTests
         Run(Sub()
                 Create("ABC", Form.Po_duge, "90", False)
                 Dim letters As Integer() = {Form.vNamList(0), Form.vNamList(1), Form.vNamList(2)}
-                Raise(Form.UndoKrT, "Click")
-                For Each id As Integer In letters
-                    AssertGone(id)
-                Next
+                AssertUndone(Form.UndoKrT, letters)
                 AssertAt(Page.Shapes("Centre"), 100, 100)
-                Assert.False(Form.UndoKrT.Visible)
-                Assert.False(Form.Skolkosozdano.Visible)
             End Sub)
     End Sub
 End Class

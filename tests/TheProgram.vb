@@ -85,8 +85,14 @@ Module TheProgram
         Return Page.Shapes.ItemFromID(Form.vNamList(index))
     End Function
 
-    Friend Sub AssertGone(id As Integer)
-        Assert.Throws(Of ArgumentException)(Function() Page.Shapes.ItemFromID(id))
+    ''' <summary>Presses the tab's Отменить: the shapes are gone, and it and the count label hide.</summary>
+    Friend Sub AssertUndone(undo As Button, ids As Integer())
+        Raise(undo, "Click")
+        For Each id As Integer In ids
+            Assert.Throws(Of ArgumentException)(Function() Page.Shapes.ItemFromID(id))
+        Next
+        Assert.False(undo.Visible)
+        Assert.False(Form.Skolkosozdano.Visible)
     End Sub
 
     Friend Sub AssertSelected(name As String)

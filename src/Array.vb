@@ -258,7 +258,7 @@ Public Class Array
         exitFlag = False : TMR.Interval = 5000 : TMR.Start() : Me.Hide()
         While ViAp.ActiveWindow.Selection.Count() <> 1
             If exitFlag = True Then
-                vNamObjC = "" : NamePerObjPR.BackColor = Color.LightGray : NamePerObjPR.Text = vNot_Sel : Me.Show() : TMR.Stop() : Exit Sub
+                vPerObjPr = "" : NamePerObjPR.BackColor = Color.LightGray : NamePerObjPR.Text = vNot_Sel : Me.Show() : TMR.Stop() : Exit Sub
             Else
                 System.Windows.Forms.Application.DoEvents()
             End If

@@ -39,11 +39,17 @@ Public Class GridTests
     <Fact>
     Public Sub FirstObjectGivesUpAfterFiveSecondsWithoutAPick()
         Run(Sub()
+                Pick(picker, "Box")
+                Pick(Form.Sel_Ferst, "Box")
                 Dim watch As Stopwatch = Stopwatch.StartNew()
                 Raise(picker, "Click")
                 Assert.InRange(watch.ElapsedMilliseconds, 4500, 30000)
                 Assert.Equal("Не выбрано", Form.NamePerObjPR.Text)
                 Assert.True(Form.Visible)
+                Assert.Equal("Box", Form.vNamObjC)
+                Form.Skolkosozdano.Text = ""
+                Raise(Form.SozdatPR, "Click")
+                Assert.Equal("", Form.Skolkosozdano.Text)
             End Sub)
     End Sub
 

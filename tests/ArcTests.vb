@@ -103,9 +103,7 @@ Public Class ArcTests
                 AssertAround(1, -15, 50)
                 AssertAround(2, -30, 50)
                 AssertAt(Page.Shapes("Box"), 150, 100)
-                Assert.Equal("Создано объектов: 2 шт.", Form.Skolkosozdano.Text)
-                Assert.True(Form.Skolkosozdano.Visible)
-                Assert.True(Form.UndoKr.Visible)
+                AssertCounted(2, Form.UndoKr)
             End Sub)
     End Sub
 

@@ -47,9 +47,9 @@ Public Class GridTests
                 Assert.Equal("Не выбрано", Form.NamePerObjPR.Text)
                 Assert.True(Form.Visible)
                 Assert.Equal("Box", Form.vNamObjC)
-                Form.Skolkosozdano.Text = ""
+                Dim before As Integer() = Form.vNamList
                 Raise(Form.SozdatPR, "Click")
-                Assert.Equal("", Form.Skolkosozdano.Text)
+                Assert.Same(before, Form.vNamList)
             End Sub)
     End Sub
 
@@ -80,9 +80,7 @@ Public Class GridTests
                     AssertAt(Made(i), expected(i - 1, 0), expected(i - 1, 1))
                 Next
                 AssertAt(Page.Shapes("Box"), 150, 100)
-                Assert.Equal("Создано объектов: 5 шт.", Form.Skolkosozdano.Text)
-                Assert.True(Form.Skolkosozdano.Visible)
-                Assert.True(Form.UndoPr.Visible)
+                AssertCounted(5, Form.UndoPr)
             End Sub)
     End Sub
 

@@ -52,8 +52,7 @@ Public Class TextTests
                 AssertLetter(1, "B", 105)
                 Assert.Equal(0, Form.vNamList(2))
                 AssertLetter(3, "D", 45)
-                Assert.True(Form.UndoKrT.Visible)
-                Assert.True(Form.Skolkosozdano.Visible)
+                AssertCounted(4, Form.UndoKrT)
             End Sub)
     End Sub
 

@@ -85,6 +85,13 @@ Module TheProgram
         Return Page.Shapes.ItemFromID(Form.vNamList(index))
     End Function
 
+    ''' <summary>The count label shows that many copies, and it and the tab's Отменить are shown.</summary>
+    Friend Sub AssertCounted(count As Integer, undo As Button)
+        Assert.Equal("Создано объектов: " & count & " шт.", Form.Skolkosozdano.Text)
+        Assert.True(Form.Skolkosozdano.Visible)
+        Assert.True(undo.Visible)
+    End Sub
+
     ''' <summary>Presses the tab's Отменить: the shapes are gone, and it and the count label hide.</summary>
     Friend Sub AssertUndone(undo As Button, ids As Integer())
         Raise(undo, "Click")

@@ -23,10 +23,14 @@ Public Class Array
     ''' </summary>
     Public ViAp As Visio.Application = GetObject(, "Visio.Application")
     ''' <summary>
-    ''' Captured once at construction and never reassigned here, so every shape lookup uses the page
-    ''' that was active when the form was created.
+    ''' Read again on every use, so shape lookups go to the page active now, the one whose shapes
+    ''' the user selects.
     ''' </summary>
-    Public visAcPg As Visio.Page = ViAp.ActivePage
+    Public ReadOnly Property visAcPg As Visio.Page
+        Get
+            Return ViAp.ActivePage
+        End Get
+    End Property
     ''' <summary>
     ''' Runs on every activation and hides the undo buttons and counter while no batch is recorded,
     ''' e.g. after ReDim vNamList(0) in either undo routine.
@@ -162,7 +166,7 @@ Public Class Array
     ''' resolves on visAcPg, the lookup throws and the catch clears the stored name.
     ''' </summary>
     Private Sub PerObjText_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PerObjText.MouseMove, Label6.MouseMove
-        If PerObjText.Text <> "Не выбран" Then
+        If vNamObjC <> "" Then
             ViAp.ActiveWindow.DeselectAll()
             Try
                 ViAp.ActiveWindow.Select(visAcPg.Shapes(vNamObjC), Visio.VisSelectArgs.visSelect)
@@ -196,7 +200,7 @@ Public Class Array
     ''' page.
     ''' </summary>
     Private Sub CentrObjText_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CentrObjText.MouseMove
-        If CentrObjText.Text <> "Не выбран" Then
+        If vNamCentrC <> "" Then
             ViAp.ActiveWindow.DeselectAll()
             Try
                 ViAp.ActiveWindow.Select(visAcPg.Shapes(vNamCentrC), Visio.VisSelectArgs.visSelect)

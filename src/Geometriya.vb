@@ -7,10 +7,14 @@ Module Geometriya
     ''' </summary>
     Public ViAp As Visio.Application = GetObject(, "Visio.Application")
     ''' <summary>
-    ''' The active page is captured once, when the field is initialised, so all three routines keep
-    ''' drawing on that page even if the user later switches to another one.
+    ''' The active page, read again on every use, so all three routines draw on the page that the
+    ''' active window shows and whose selection they write to.
     ''' </summary>
-    Public visAcPg As Visio.Page = ViAp.ActivePage
+    Public ReadOnly Property visAcPg As Visio.Page
+        Get
+            Return ViAp.ActivePage
+        End Get
+    End Property
     ''' <summary>
     ''' Creates Shtuk-1 copies of the shape named vNamObjC around the centre shape vNamCentrC, so
     ''' that together with the original there are Shtuk items. One of three branches runs: a 1D
@@ -23,7 +27,7 @@ Module Geometriya
 
         ' DopAngliz starts at the extra-angle value and grows by that same value after every copy,
         ' so copy i gets i times the extra angle on top of its step rotation.
-        Dim Shag, a, b, resX, resY As Double, DopAngliz As Integer = Val(Array.DopAngl.Text)
+        Dim Shag, a, b, resX, resY As Double, DopAngliz As Double = Val(Array.DopAngl.Text)
 
         Dim AngZ, Centr_X, Centr_Y, Z_X, Z_Y, P As Double, PZ1 As Double = 0
         Dim ZX, ZY, L As Double, Shtuk As Integer = Val(Array.Shtuk.Text)
@@ -548,14 +552,14 @@ Module Geometriya
         ' Every space is swapped for a marker character, so the LTrim calls that pop letters below
         ' cannot swallow spaces inside the text.
         HVOST = Replace(HVOST, " ", Chr(128), 1)
-        Zazap_X = visAcPg.Shapes(Array.vNamCentrT).Cells("PinX").Result(0)
-        Zazap_Y = visAcPg.Shapes(Array.vNamCentrT).Cells("PinY").Result(0)
 
 
         Dim LiTe As Integer = Len(HVOST)
         UgolMemyT = Array.Ugol.Text
         ' At least two characters and a positive radius are needed; otherwise nothing is drawn.
         If Array.vNamCentrT > "" And LiTe > 1 And Radius > 0 Then
+            Zazap_X = visAcPg.Shapes(Array.vNamCentrT).Cells("PinX").Result(0)
+            Zazap_Y = visAcPg.Shapes(Array.vNamCentrT).Cells("PinY").Result(0)
             ' Spread mode divides the total angle between the letters; step mode uses it per
             ' letter. RazvXU is the start angle, set so the run sits evenly around 90°: 90° over 4
             ' letters gives 30° steps starting at 135°, so the letters fall at 135, 105, 75 and
@@ -653,12 +657,12 @@ Module Geometriya
                 End If
             Next
         End If
-        ' This count is the length minus one, matching slot 0 plus one slot for each later
-        ' character.
-        If Array.vNamList.Length > 1 Then
+        ' The count is of the slots that hold a letter's ID; spaces and undrawn text leave theirs 0.
+        Dim Sozdano As Integer = Array.vNamList.Count(Function(ID) ID <> 0)
+        If Sozdano > 0 Then
             Array.UndoKrT.Visible = True
             Array.Skolkosozdano.Visible = True
-            Array.Skolkosozdano.Text = "Создано объектов: " & Array.vNamList.Length - 1 & " шт."
+            Array.Skolkosozdano.Text = "Создано объектов: " & Sozdano & " шт."
         End If
     End Sub
 

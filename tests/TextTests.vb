@@ -52,7 +52,7 @@ Public Class TextTests
                 AssertLetter(1, "B", 105)
                 Assert.Equal(0, Form.vNamList(2))
                 AssertLetter(3, "D", 45)
-                AssertCounted(4, Form.UndoKrT)
+                AssertCounted(3, Form.UndoKrT)
             End Sub)
     End Sub
 

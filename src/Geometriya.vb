@@ -114,13 +114,13 @@ Module Geometriya
                 ' as 0 and its radius of 0 keeps it on the centre.
                 If RoU = 0 Then
                     AngZ = 0
-                    ZX = 57.29577951308232 * Math.Atan2(LU, LK)
+                    ZX = 180 / Math.PI * Math.Atan2(LU, LK)
                 ElseIf L = 0 Then
                     ZX = 0
-                    AngZ = 57.29577951308232 * Math.Atan2(End_Y, End_X)
+                    AngZ = 180 / Math.PI * Math.Atan2(End_Y, End_X)
                 Else
-                    AngZ = 57.29577951308232 * Math.Atan2(End_Y, End_X)
-                    ZX = 57.29577951308232 * Math.Atan2(LU, LK)
+                    AngZ = 180 / Math.PI * Math.Atan2(End_Y, End_X)
+                    ZX = 180 / Math.PI * Math.Atan2(LU, LK)
                 End If
 
 
@@ -133,9 +133,9 @@ Module Geometriya
                 ' at (20, 34.64) relative to the centre.
                 For i = 1 To Shtuk - 1
 
-                    P = 0.017453292519943295 * (AngZ + Shag)
+                    P = Math.PI / 180 * (AngZ + Shag)
 
-                    Dim P2 As Double = 0.017453292519943295 * (ZX + Shag)
+                    Dim P2 As Double = Math.PI / 180 * (ZX + Shag)
 
                     ZAZA_X = Math.Cos(P) * RoU
                     Vis_X = Math.Cos(P2) * L
@@ -193,7 +193,7 @@ Module Geometriya
                 If RoU = 0 Then
                     PZ1 = 0
                 Else
-                    PZ1 = 57.29577951308232 * Math.Atan2(ZAZA_Y, ZAZA_X)
+                    PZ1 = 180 / Math.PI * Math.Atan2(ZAZA_Y, ZAZA_X)
                 End If
 
                 If PZ1 < 0 Then
@@ -206,7 +206,7 @@ Module Geometriya
                 ' stays parallel to the original.
                 For i = 1 To Shtuk - 1
 
-                    P = 0.017453292519943295 * (PZ1 + Shag)
+                    P = Math.PI / 180 * (PZ1 + Shag)
                     Vis_Y = Math.Sin(P) * RoU
                     Vis_X = Math.Cos(P) * RoU
                     ViAp.ScreenUpdating = False
@@ -259,7 +259,7 @@ Module Geometriya
                 If RoU = 0 Then
                     PZ1 = 0
                 Else
-                    PZ1 = 57.29577951308232 * Math.Atan2(ZAZA_Y, ZAZA_X)
+                    PZ1 = 180 / Math.PI * Math.Atan2(ZAZA_Y, ZAZA_X)
                 End If
 
                 If PZ1 < 0 Then
@@ -577,7 +577,7 @@ Module Geometriya
 
             ' Converts the start angle to radians and then to an offset on the circle, in inches
             ' because the radius was divided by 25.4.
-            ZAZA = 0.017453292519943295 * RazvXU
+            ZAZA = Math.PI / 180 * RazvXU
             ZAZA_Y = Math.Sin(ZAZA) * Radius
             ZAZA_X = Math.Cos(ZAZA) * Radius
             ' Takes the first character, then overwrites it with a space and trims that space
@@ -607,7 +607,7 @@ Module Geometriya
             _sav.Cells("PinY").Formula = Zazap_Y + ZAZA_Y
             ' The angle is written as a bare number, which the cell reads as radians; subtracting
             ' 90° turns the letter along the tangent, so it stands upright at the top of the arc.
-            _sav.Cells("Angle").FormulaForce = ((RazvXU - 90) * 0.017453292519943295)
+            _sav.Cells("Angle").FormulaForce = ((RazvXU - 90) * (Math.PI / 180))
             ' The code relies on the newly drawn shape being the primary item of the selection.
             If Array.Snap_T.Checked = True Then
                 ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinX").FormulaForce = Array.vNamCentrT & "!PinX+" & ZAZA_X
@@ -628,7 +628,7 @@ Module Geometriya
                 If T = Chr(128) Then
                 Else
 
-                    ZAZA = 0.017453292519943295 * (RazvXU - UgolMegduT)
+                    ZAZA = Math.PI / 180 * (RazvXU - UgolMegduT)
                     ZAZA_Y = Math.Sin(ZAZA) * Radius
                     ZAZA_X = Math.Cos(ZAZA) * Radius
 
@@ -638,7 +638,7 @@ Module Geometriya
                     visAcPg.Shapes(IDDump).Duplicate()
                     ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinX").FormulaForce = Zazap_X + ZAZA_X
                     ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinY").FormulaForce = Zazap_Y + ZAZA_Y
-                    ViAp.ActiveWindow.Selection.PrimaryItem.Cells("Angle").FormulaForce = ((RazvXU - UgolMegduT - 90) * 0.017453292519943295)
+                    ViAp.ActiveWindow.Selection.PrimaryItem.Cells("Angle").FormulaForce = ((RazvXU - UgolMegduT - 90) * (Math.PI / 180))
 
                     ViAp.ActiveWindow.Selection.PrimaryItem.Text = T
                     If Array.Snap_T.Checked = True Then

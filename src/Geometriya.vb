@@ -27,10 +27,10 @@ Module Geometriya
 
         ' DopAngliz starts at the extra-angle value and grows by that same value after every copy,
         ' so copy i gets i times the extra angle on top of its step rotation.
-        Dim Shag, a, b, resX, resY As Double, DopAngliz As Double = Val(Array.DopAngl.Text)
+        Dim Shag, a, resX, resY As Double, DopAngliz As Double = Val(Array.DopAngl.Text)
 
-        Dim AngZ, Centr_X, Centr_Y, Z_X, Z_Y, P As Double, PZ1 As Double = 0
-        Dim ZX, ZY, L As Double, Shtuk As Integer = Val(Array.Shtuk.Text)
+        Dim AngZ, Z_X, Z_Y, P As Double, PZ1 As Double = 0
+        Dim ZX, L As Double, Shtuk As Integer = Val(Array.Shtuk.Text)
         Dim Pin_X, Pin_Y, End_X, End_Y, ZAZA_X, ZAZA_Y, Vis_X, Vis_Y, LU, LK, RoU As Double, D As String, Png As Boolean = False
 
 
@@ -368,11 +368,11 @@ Module Geometriya
     ''' </summary>
     Public Sub New_ArrayPr()
 
-        Dim ShtukR, ShtukC, OstatokR, OstatokC As Integer
+        Dim ShtukR, ShtukC As Integer
 
 
         Dim PinPX As Double = 0, PinPY As Double = 0, PosledPinPX As Double = 0, PosledPinPY As Double = 0
-        Dim AfterPinX, AfterPinY As Integer, n As Integer = 1, Imya As String, TrPinX As Double, TrPinY, TrEndX, TrEndY As Double
+        Dim n As Integer = 1, Imya As String, TrPinX As Double, TrPinY As Double
         Dim PTrPinX As Double = 0, PTrPinY As Double = 0, PTrEndX As Double = 0, PTrEndY As Double = 0
         Dim Dolgota As Boolean = False
         ' With no source shape chosen, the routine does nothing at all.

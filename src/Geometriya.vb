@@ -31,7 +31,7 @@ Module Geometriya
 
         Dim AngZ, Z_X, Z_Y, P As Double, PZ1 As Double = 0
         Dim ZX, L As Double, Shtuk As Integer = Val(Array.Shtuk.Text)
-        Dim Pin_X, Pin_Y, End_X, End_Y, ZAZA_X, ZAZA_Y, Vis_X, Vis_Y, LU, LK, RoU As Double, D As String, Png As Boolean = False
+        Dim Pin_X, Pin_Y, End_X, End_Y, ZAZA_X, ZAZA_Y, Vis_X, Vis_Y, LU, LK, RoU As Double, D As String, Dolgota As Boolean = False
 
 
         ' The work needs an object, a centre and a count of at least two; with fewer, the routine
@@ -44,7 +44,7 @@ Module Geometriya
             ' In COM a Boolean True comes back as -1, so this picks out 1D shapes, which are
             ' placed by their begin and end points rather than by the pin alone.
             If visAcPg.Shapes(Array.vNamObjC).OneD = -1 Then
-                Png = True
+                Dolgota = True
             End If
 
 
@@ -93,7 +93,7 @@ Module Geometriya
 
             ' Rotated 1D case: each endpoint is turned about the centre on its own circle, so the
             ' line keeps its length and its direction relative to the centre.
-            If Png = True And Array.Povorot.Checked = True Then
+            If Dolgota = True And Array.Povorot.Checked = True Then
                 ZAZA_X = visAcPg.Shapes(Array.vNamObjC).Cells("BeginX").Result(70)
                 ZAZA_Y = visAcPg.Shapes(Array.vNamObjC).Cells("BeginY").Result(70)
                 Vis_X = visAcPg.Shapes(Array.vNamObjC).Cells("EndX").Result(70)
@@ -177,7 +177,7 @@ Module Geometriya
             End If
             ' Unrotated 1D case: only the pin moves around the centre, and the line keeps its
             ' original direction and length.
-            If Png = True And Array.Povorot.Checked = False Then
+            If Dolgota = True And Array.Povorot.Checked = False Then
                 Pin_X = visAcPg.Shapes(Array.vNamObjC).Cells("PinX").Result(70)
                 Pin_Y = visAcPg.Shapes(Array.vNamObjC).Cells("PinY").Result(70)
                 ' End_X and End_Y hold the offset from the pin to the end point, taken from the
@@ -243,7 +243,7 @@ Module Geometriya
             End If
             ' 2D case: each copy is dropped, then moved by its pin to the rotated position, and
             ' may be rotated and linked to the centre.
-            If Png = False Then
+            If Dolgota = False Then
                 Pin_X = visAcPg.Shapes(Array.vNamObjC).Cells("PinX").Result(70)
                 Pin_Y = visAcPg.Shapes(Array.vNamObjC).Cells("PinY").Result(70)
                 ZAZA_X = Pin_X - Z_X
@@ -544,7 +544,7 @@ Module Geometriya
         Dim UgolMemyT, UgolMegduT, ZAZA, ZAZA_X, ZAZA_Y As Double
 
 
-        Dim IDDump As String
+        Dim ImyaShablona As String
         ' Leading spaces are removed first, so the first letter is always a visible character.
         HVOST = LTrim(Array.TextT.Text)
         ' One slot for each character, including spaces, even though no shape is made for a space.
@@ -590,24 +590,24 @@ Module Geometriya
 
             ' A 1×1 rectangle with no line, no fill and no margins, sized to its text by guarded
             ' formulas, serves as the letter template.
-            Dim _sav As Visio.Shape = visAcPg.DrawRectangle(0, 0, 1, 1)
-            _sav.Cells("LinePattern").Formula = 0
-            _sav.Cells("FillPattern").Formula = 0
-            _sav.Cells("LeftMargin").Formula = 0
-            _sav.Cells("RightMargin").Formula = 0
-            _sav.Cells("TopMargin").Formula = 0
-            _sav.Cells("BottomMargin").Formula = 0
+            Dim Shablon As Visio.Shape = visAcPg.DrawRectangle(0, 0, 1, 1)
+            Shablon.Cells("LinePattern").Formula = 0
+            Shablon.Cells("FillPattern").Formula = 0
+            Shablon.Cells("LeftMargin").Formula = 0
+            Shablon.Cells("RightMargin").Formula = 0
+            Shablon.Cells("TopMargin").Formula = 0
+            Shablon.Cells("BottomMargin").Formula = 0
 
-            _sav.Text = T
-            _sav.Cells("Width").Formula = "GUARD(Char.Size)"
-            _sav.Cells("Height").Formula = "GUARD(Char.Size)"
-            _sav.Cells("VerticalAlign").Formula = 1
+            Shablon.Text = T
+            Shablon.Cells("Width").Formula = "GUARD(Char.Size)"
+            Shablon.Cells("Height").Formula = "GUARD(Char.Size)"
+            Shablon.Cells("VerticalAlign").Formula = 1
 
-            _sav.Cells("PinX").Formula = Zazap_X + ZAZA_X
-            _sav.Cells("PinY").Formula = Zazap_Y + ZAZA_Y
+            Shablon.Cells("PinX").Formula = Zazap_X + ZAZA_X
+            Shablon.Cells("PinY").Formula = Zazap_Y + ZAZA_Y
             ' The angle is written as a bare number, which the cell reads as radians; subtracting
             ' 90° turns the letter along the tangent, so it stands upright at the top of the arc.
-            _sav.Cells("Angle").FormulaForce = ((RazvXU - 90) * (Math.PI / 180))
+            Shablon.Cells("Angle").FormulaForce = ((RazvXU - 90) * (Math.PI / 180))
             ' The code relies on the newly drawn shape being the primary item of the selection.
             If Array.Snap_T.Checked = True Then
                 ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinX").FormulaForce = Array.vNamCentrT & "!PinX+" & ZAZA_X
@@ -615,7 +615,7 @@ Module Geometriya
             End If
             ' The first letter's ID goes into slot 0, so slots 0 to LiTe-1 hold all the letters.
             Array.vNamList(0) = ViAp.ActiveWindow.Selection.PrimaryItem.ID
-            IDDump = _sav.Name
+            ImyaShablona = Shablon.Name
 
             ' UgolMegduT starts at one step and grows after every character, so character i sits
             ' at RazvXU minus i steps.
@@ -635,7 +635,7 @@ Module Geometriya
 
                     ' Duplicating the template keeps its formatting; the code relies on the
                     ' duplicate becoming the selection's primary item for the writes that follow.
-                    visAcPg.Shapes(IDDump).Duplicate()
+                    visAcPg.Shapes(ImyaShablona).Duplicate()
                     ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinX").FormulaForce = Zazap_X + ZAZA_X
                     ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinY").FormulaForce = Zazap_Y + ZAZA_Y
                     ViAp.ActiveWindow.Selection.PrimaryItem.Cells("Angle").FormulaForce = ((RazvXU - UgolMegduT - 90) * (Math.PI / 180))

@@ -7,7 +7,7 @@ Namespace Microsoft.Office.Interop.Visio
         Private ReadOnly page As Page
         Private ReadOnly list As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False}
         Private window As Window
-        Private shown As Shape() = {}
+        Private listed As Shape() = {}
 
         Friend Sub New(title As String, page As Page)
             Me.page = page
@@ -24,11 +24,11 @@ Namespace Microsoft.Office.Interop.Visio
         End Sub
 
         Private Sub Picked(sender As Object, e As EventArgs)
-            If list.SelectedIndex >= 0 Then window.SelectOnly(shown(list.SelectedIndex))
+            If list.SelectedIndex >= 0 Then window.SelectOnly(listed(list.SelectedIndex))
         End Sub
 
         Friend Sub ShowPage()
-            shown = page.Items.ToArray()
+            listed = page.Items.ToArray()
             list.BeginUpdate()
             list.Items.Clear()
             list.Items.AddRange(page.Lines().ToArray())
@@ -38,7 +38,7 @@ Namespace Microsoft.Office.Interop.Visio
 
         Friend Sub ShowSelection()
             Dim selected As List(Of Shape) = window.Selection.Items
-            list.SelectedIndex = If(selected.Count = 0, -1, System.Array.IndexOf(shown, selected.Last()))
+            list.SelectedIndex = If(selected.Count = 0, -1, System.Array.IndexOf(listed, selected.Last()))
         End Sub
     End Class
 End Namespace

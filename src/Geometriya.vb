@@ -540,7 +540,7 @@ Module Geometriya
     ''' centred on the vertical through the centre, and spaces leave gaps without making shapes.
     ''' </summary>
     Public Sub New_Duga_Text()
-        Dim Radius As Double = Array.Radius.Text / 25.4, HVOST, T As String, Zazap_X, Zazap_Y, RazvXU As Double
+        Dim Radius As Double = Array.Radius.Text / 25.4, HVOST, T As String, Centr_X, Centr_Y, RazvXU As Double
         Dim UgolMemyT, UgolMegduT, ZAZA, ZAZA_X, ZAZA_Y As Double
 
 
@@ -558,8 +558,8 @@ Module Geometriya
         UgolMemyT = Array.Ugol.Text
         ' At least two characters and a positive radius are needed; otherwise nothing is drawn.
         If Array.vNamCentrT > "" And LiTe > 1 And Radius > 0 Then
-            Zazap_X = visAcPg.Shapes(Array.vNamCentrT).Cells("PinX").Result(0)
-            Zazap_Y = visAcPg.Shapes(Array.vNamCentrT).Cells("PinY").Result(0)
+            Centr_X = visAcPg.Shapes(Array.vNamCentrT).Cells("PinX").Result(0)
+            Centr_Y = visAcPg.Shapes(Array.vNamCentrT).Cells("PinY").Result(0)
             ' Spread mode divides the total angle between the letters; step mode uses it per
             ' letter. RazvXU is the start angle, set so the run sits evenly around 90°: 90° over 4
             ' letters gives 30° steps starting at 135°, so the letters fall at 135, 105, 75 and
@@ -603,8 +603,8 @@ Module Geometriya
             Shablon.Cells("Height").Formula = "GUARD(Char.Size)"
             Shablon.Cells("VerticalAlign").Formula = 1
 
-            Shablon.Cells("PinX").Formula = Zazap_X + ZAZA_X
-            Shablon.Cells("PinY").Formula = Zazap_Y + ZAZA_Y
+            Shablon.Cells("PinX").Formula = Centr_X + ZAZA_X
+            Shablon.Cells("PinY").Formula = Centr_Y + ZAZA_Y
             ' The angle is written as a bare number, which the cell reads as radians; subtracting
             ' 90° turns the letter along the tangent, so it stands upright at the top of the arc.
             Shablon.Cells("Angle").FormulaForce = ((RazvXU - 90) * (Math.PI / 180))
@@ -636,8 +636,8 @@ Module Geometriya
                     ' Duplicating the template keeps its formatting; the code relies on the
                     ' duplicate becoming the selection's primary item for the writes that follow.
                     visAcPg.Shapes(ImyaShablona).Duplicate()
-                    ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinX").FormulaForce = Zazap_X + ZAZA_X
-                    ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinY").FormulaForce = Zazap_Y + ZAZA_Y
+                    ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinX").FormulaForce = Centr_X + ZAZA_X
+                    ViAp.ActiveWindow.Selection.PrimaryItem.Cells("PinY").FormulaForce = Centr_Y + ZAZA_Y
                     ViAp.ActiveWindow.Selection.PrimaryItem.Cells("Angle").FormulaForce = ((RazvXU - UgolMegduT - 90) * (Math.PI / 180))
 
                     ViAp.ActiveWindow.Selection.PrimaryItem.Text = T
